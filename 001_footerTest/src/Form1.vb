@@ -231,6 +231,7 @@ Public Class Form1
     ''' buttons and the frame.
     ''' </summary>
     Private Sub SizeButton()
+        TitleBarButtonRectangle.Width = GetSystemMetrics(SM_CXSMSIZE)
         TitleBarButtonRectangle.X = Me.Width - GetRightEdgeOffset(Me.Handle) - _
         TitleBarButtonRectangle.Width + B_EDGE
         If Me.WindowState = FormWindowState.Normal Then
