@@ -8,6 +8,12 @@ namespace JALMENO.Managed.Forms.Controls
         public ResourceManagerDialog()
         {
             this.InitializeComponent();
+            this.Load += this.ResourceManagerDialog_Load;
+            this.Button1.Click += this.Button1_Click;
+            this.Button2.Click += this.Button2_Click;
+            this.Button3.Click += this.Button3_Click;
+            this.ComboBox1.SelectedIndexChanged += this.ComboBox1_SelectedIndexChanged;
+            this.ListBox1.SelectedIndexChanged += this.ListBox1_SelectedIndexChanged;
         }
         [global::System.Diagnostics.DebuggerNonUserCode()]
         protected override void Dispose(bool disposing)
@@ -399,16 +405,120 @@ namespace JALMENO.Managed.Forms.Controls
         }
 
         private global::System.Windows.Forms.Button _Button2;
+        // The .resx files in the current folder and its subfolders, as paths relative to it.
         private global::System.Collections.Generic.List<string> GetresourceFiles()
         {
-            global::System.Collections.Generic.List<string> resourceFiles = null;
+            global::System.Collections.Generic.List<string> resourceFiles = new global::System.Collections.Generic.List<string>();
+            foreach (string file in global::System.IO.Directory.GetFiles(".", "*.resx", global::System.IO.SearchOption.AllDirectories))
+            {
+                resourceFiles.Add(file.Substring(2));
+            }
             return resourceFiles;
         }
 
         private global::System.Collections.Generic.List<string> GetResources(string ResourceFile)
         {
-            global::System.Collections.Generic.List<string> resources = null;
+            global::System.Collections.Generic.List<string> resources = new global::System.Collections.Generic.List<string>();
+            foreach (global::System.Resources.ResXDataNode node in this.GetResourceNodes(ResourceFile))
+            {
+                resources.Add(node.Name);
+            }
             return resources;
+        }
+
+        // The entries of a .resx file as they stand in it, without creating their values.
+        private global::System.Collections.Generic.List<global::System.Resources.ResXDataNode> GetResourceNodes(string ResourceFile)
+        {
+            global::System.Collections.Generic.List<global::System.Resources.ResXDataNode> nodes = new global::System.Collections.Generic.List<global::System.Resources.ResXDataNode>();
+            using (global::System.Resources.ResXResourceReader reader = new global::System.Resources.ResXResourceReader(ResourceFile))
+            {
+                reader.UseResXDataNodes = true;
+                foreach (global::System.Collections.DictionaryEntry entry in reader)
+                {
+                    nodes.Add((global::System.Resources.ResXDataNode)entry.Value);
+                }
+            }
+            return nodes;
+        }
+
+        // The image file picked in an OpenFileDialog, or null when it is cancelled.
+        private string PickImageFile()
+        {
+            using (global::System.Windows.Forms.OpenFileDialog dialog = new global::System.Windows.Forms.OpenFileDialog())
+            {
+                dialog.Filter = "Image files|*.bmp;*.gif;*.jpg;*.jpeg;*.png;*.ico;*.tif;*.tiff|All files|*.*";
+                return dialog.ShowDialog(this) == global::System.Windows.Forms.DialogResult.OK ? dialog.FileName : null;
+            }
+        }
+
+        private void ResourceManagerDialog_Load(object sender, global::System.EventArgs e)
+        {
+            this.ComboBox1.Items.AddRange(this.GetresourceFiles().ToArray());
+        }
+
+        // Local Resource: Import...
+        private void Button1_Click(object sender, global::System.EventArgs e)
+        {
+            string file = this.PickImageFile();
+            if (file != null)
+            {
+                this.Panel1.BackgroundImage = global::System.Drawing.Image.FromFile(file);
+            }
+        }
+
+        // Local Resource: Clear
+        private void Button2_Click(object sender, global::System.EventArgs e)
+        {
+            this.Panel1.BackgroundImage = null;
+        }
+
+        // Project Resource File: Import... adds the picked image to the chosen .resx, named after the file.
+        private void Button3_Click(object sender, global::System.EventArgs e)
+        {
+            string resourceFile = (string)this.ComboBox1.SelectedItem;
+            if (resourceFile == null)
+            {
+                return;
+            }
+            string file = this.PickImageFile();
+            if (file == null)
+            {
+                return;
+            }
+            string name = global::System.IO.Path.GetFileNameWithoutExtension(file);
+            global::System.Collections.Generic.List<global::System.Resources.ResXDataNode> nodes = this.GetResourceNodes(resourceFile);
+            using (global::System.Drawing.Image image = global::System.Drawing.Image.FromFile(file))
+            using (global::System.Resources.ResXResourceWriter writer = new global::System.Resources.ResXResourceWriter(resourceFile))
+            {
+                foreach (global::System.Resources.ResXDataNode node in nodes)
+                {
+                    if (node.Name != name)
+                    {
+                        writer.AddResource(node);
+                    }
+                }
+                writer.AddResource(name, image);
+            }
+            this.ComboBox1_SelectedIndexChanged(sender, e);
+        }
+
+        private void ComboBox1_SelectedIndexChanged(object sender, global::System.EventArgs e)
+        {
+            this.ListBox1.Items.Clear();
+            this.ListBox1.Items.AddRange(this.GetResources((string)this.ComboBox1.SelectedItem).ToArray());
+        }
+
+        // Shows the chosen resource in the preview when it is an image.
+        private void ListBox1_SelectedIndexChanged(object sender, global::System.EventArgs e)
+        {
+            if (this.ListBox1.SelectedItem == null)
+            {
+                return;
+            }
+            using (global::System.Resources.ResXResourceSet resources = new global::System.Resources.ResXResourceSet((string)this.ComboBox1.SelectedItem))
+            {
+                this.Panel1.BackgroundImage = resources.GetObject((string)this.ListBox1.SelectedItem) as global::System.Drawing.Image;
+            }
         }
     }
 }
