@@ -52,6 +52,10 @@ Public Class Form1
     Public Shared Function GetWindowDC(ByVal hWnd As IntPtr) As IntPtr
     End Function
 
+    <DllImport("user32.dll", EntryPoint:="ReleaseDC")> _
+    Public Shared Function ReleaseDC(ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As Integer
+    End Function
+
 
     <DllImport("user32.dll", EntryPoint:="GetWindowLong")> _
     Private Shared Function GetWindowLongPtr32(ByVal hWnd As IntPtr, ByVal nIndex As Integer) _
@@ -83,7 +87,7 @@ Public Class Form1
                 ' If the mouse pointer is within the boundaries of the
                 ' custom title bar button, change the button state.
             Case WM_NCMOUSEMOVE
-                If TitleBarButtonRectangle.Contains(GetNonClientPoint(CInt(m.LParam))) Then
+                If TitleBarButtonRectangle.Contains(GetNonClientPoint(m.LParam)) Then
                     If TitleBarMouseIsDown Then
                         If (TitleBarButtonState <> ButtonState.Pressed) Then
                             TitleBarButtonState = ButtonState.Pressed
@@ -119,7 +123,7 @@ Public Class Form1
             Case WM_NCLBUTTONDOWN
                 ' A press on the button is kept from the default handler, so it starts no caption
                 ' drag or other title-bar action.
-                If TitleBarButtonRectangle.Contains(GetNonClientPoint(CInt(m.LParam))) Then
+                If TitleBarButtonRectangle.Contains(GetNonClientPoint(m.LParam)) Then
                     TitleBarButtonState = ButtonState.Pressed
                     DrawButton(TitleBarButtonState)
                     ' This flag outlives the press. WM_NCMOUSEMOVE reads it to choose between
@@ -133,7 +137,7 @@ Public Class Form1
             Case WM_NCLBUTTONUP
                 ' A click counts only when both the press and the release happen on the button. A
                 ' release there after a press elsewhere goes to the default handler.
-                If TitleBarMouseIsDown AndAlso TitleBarButtonRectangle.Contains(GetNonClientPoint(CInt(m.LParam))) Then
+                If TitleBarMouseIsDown AndAlso TitleBarButtonRectangle.Contains(GetNonClientPoint(m.LParam)) Then
                     TitleBarButtonState = ButtonState.Hot
                     DrawButton(TitleBarButtonState)
                     ' Horrible hack to get the hot-tracking UI to work properly 
@@ -156,7 +160,7 @@ Public Class Form1
             Case WM_NCLBUTTONDBLCLK
                 ' A double-click on the button is dropped so the caption's default double-click
                 ' action does not fire. Double-clicks elsewhere pass through.
-                If Not TitleBarButtonRectangle.Contains(GetNonClientPoint(CInt(m.LParam))) Then
+                If Not TitleBarButtonRectangle.Contains(GetNonClientPoint(m.LParam)) Then
                     MyBase.WndProc(m)
                 End If
             Case Else
@@ -166,18 +170,20 @@ Public Class Form1
 
     ''' <summary>
     ''' Turns the screen position packed in a non-client mouse message into a point relative to the
-    ''' window's top-left corner. The low 16 bits hold x and the high 16 bits hold y. For example,
+    ''' window's top-left corner. The low 16 bits hold x and the next 16 bits hold y, each signed, as
+    ''' a screen left of or above the primary one has negative coordinates. For example,
     ''' lParam &amp;H0078012C is (300, 120), and with Location (200, 100) the result is (100, 20).
     ''' </summary>
-    Private Function GetNonClientPoint(ByVal lParam As Integer) As Drawing.Point
-        Dim p As New Drawing.Point(lParam And &H7FFF, lParam >> 16)
+    Private Function GetNonClientPoint(ByVal lParam As IntPtr) As Drawing.Point
+        Dim p As New Drawing.Point(CInt((lParam.ToInt64() << 48) >> 48), CInt((lParam.ToInt64() << 32) >> 48))
         Return (p - CType(Me.Location, Drawing.Size))
     End Function
 
     Private Sub DrawButton(ByVal state As ButtonState)
         ' GetWindowDC covers the whole window, title bar included. That is why
         ' TitleBarButtonRectangle is measured from the window corner and not the client area.
-        Dim dc As Drawing.Graphics = Graphics.FromHdc(GetWindowDC(Me.Handle))
+        Dim hdc As IntPtr = GetWindowDC(Me.Handle)
+        Dim dc As Drawing.Graphics = Graphics.FromHdc(hdc)
         ' Center the string you are drawing on the custom title bar
         ' button. The example only uses the "?" character.
         Dim stringStyle As Drawing.StringFormat = New StringFormat()
@@ -221,8 +227,10 @@ Public Class Form1
         If Not VisualStyleRenderer.IsSupported Then
             dc.DrawString("?", Me.Font, Brushes.White, TitleBarButtonRectangle, stringStyle)
         End If
-        ' Dispose of the string format and the device context
+        ' Dispose of the string format and the Graphics, and release the device context, which
+        ' disposing the Graphics does not do
         dc.Dispose()
+        ReleaseDC(Me.Handle, hdc)
         stringStyle.Dispose()
     End Sub
 

@@ -19,9 +19,11 @@ Public Class ProbeForm
         MyBase.DefWndProc(m)
     End Sub
 
-    ' Hands WndProc the non-client mouse message Windows would send for a screen point.
+    ' Hands WndProc the non-client mouse message Windows would send for a screen point: x and y in
+    ' the low and high 16 bits of 32, which a 64-bit lParam holds unsigned.
     Public Sub Send(msg As Integer, screenPoint As Point)
-        Dim m = Message.Create(Handle, msg, IntPtr.Zero, New IntPtr((screenPoint.Y << 16) Or screenPoint.X))
+        Dim lParam = CLng((screenPoint.Y << 16) Or (screenPoint.X And &HFFFF)) And &HFFFFFFFFL
+        Dim m = Message.Create(Handle, msg, IntPtr.Zero, New IntPtr(lParam))
         WndProc(m)
     End Sub
 
@@ -126,6 +128,16 @@ Public Class TitleBarButtonTests
             Assert.Equal({"You clicked the button on the title bar."}, MessageBoxesOf(form, WM_NCLBUTTONUP, form.OnButton))
             Assert.Equal("Hot", form.State)
             Assert.DoesNotContain(WM_NCLBUTTONUP, form.Passed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PressOnTheButtonOfAWindowLeftOfAndAboveThePrimaryScreen()
+        Using form As New ProbeForm()
+            form.Location = New Point(-400, -300)
+            form.Send(WM_NCLBUTTONDOWN, form.OnButton)
+            Assert.Equal("Pressed", form.State)
+            Assert.DoesNotContain(WM_NCLBUTTONDOWN, form.Passed)
         End Using
     End Sub
 

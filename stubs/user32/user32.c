@@ -5,6 +5,7 @@
 
 /* libgdiplus: a Graphics on an X drawable, which Mono's Graphics.FromHdc accepts as a device context. */
 int GdipCreateFromXDrawable_linux(Drawable drawable, Display *display, void **graphics);
+int GdipDeleteGraphics(void *graphics);
 
 static Display *display;
 
@@ -94,4 +95,10 @@ void *GetWindowDC(void *hwnd)
     void *graphics = NULL;
     GdipCreateFromXDrawable_linux((Drawable)hwnd, get_display(), &graphics);
     return graphics;
+}
+
+/* Frees what GetWindowDC gave; nonzero when it was released. */
+int ReleaseDC(void *hwnd, void *hdc)
+{
+    return GdipDeleteGraphics(hdc) == 0;
 }
